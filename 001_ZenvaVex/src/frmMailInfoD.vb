@@ -154,16 +154,16 @@ Public Class frmMailInfoD
         m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "SmtpPort", txtSmtpPort.Text.Trim, False)
         If chkAuthenticate.Checked = True Then
             m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "Authenticate", "True", False)
-            ' SMTP credentials are stored only when "Same" is chosen, and there they hold the
-            ' copied POP3 values. Otherwise empty strings are written.
+            ' SMTP credentials are stored from the SMTP fields: with "Same" they hold the copied
+            ' POP3 values, otherwise the separate account typed there.
             If optSame.Checked = True Then
                 m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "Same", "True", False)
                 m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "SmtpUserID", txtSmtpUserID.Text.Trim, False)
                 m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "SmtpPassword", m_objCipher.mfnc_strEncrypt(txtSmtpPassword.Text.Trim), False)
             Else
                 m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "Same", "False", False)
-                m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "SmtpUserID", "", False)
-                m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "SmtpPassword", "", False)
+                m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "SmtpUserID", txtSmtpUserID.Text.Trim, False)
+                m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "SmtpPassword", m_objCipher.mfnc_strEncrypt(txtSmtpPassword.Text.Trim), False)
             End If
         Else
             m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "Authenticate", "False", False)
