@@ -25,7 +25,7 @@ Namespace Writer
         Friend Function mfnc_objMessage() As MimeMessage
             Dim objMessage As New MimeMessage
             For Each objHeader As KeyValuePair(Of String, String) In Headers
-                objMessage.Headers.Add(objHeader.Key, objHeader.Value)
+                objMessage.Headers.Replace(objHeader.Key, objHeader.Value)
             Next
             objMessage.Body = New MimeKit.TextPart("plain") With {.Text = MainPart.Text}
             Return objMessage
