@@ -814,12 +814,12 @@ Partial Class frmSndScheduleMail
         Me.Controls.Add(Me.lblBody_00)
         Me.Controls.Add(Me.lblTitle_00)
         Me.Controls.Add(Me.lblDateTime_00)
+        Me.Controls.Add(Me.lblBase_00)
         Me.Controls.Add(Me.Label3)
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.StatusStrip1)
         Me.Controls.Add(Me.MenuStrip1)
-        Me.Controls.Add(Me.lblBase_00)
         Me.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MainMenuStrip = Me.MenuStrip1
