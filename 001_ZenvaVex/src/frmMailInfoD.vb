@@ -154,17 +154,15 @@ Public Class frmMailInfoD
         m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "SmtpPort", txtSmtpPort.Text.Trim, False)
         If chkAuthenticate.Checked = True Then
             m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "Authenticate", "True", False)
-            ' SMTP credentials are stored from the SMTP fields: with "Same" they hold the copied
-            ' POP3 values, otherwise the separate account typed there.
             If optSame.Checked = True Then
                 m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "Same", "True", False)
-                m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "SmtpUserID", txtSmtpUserID.Text.Trim, False)
-                m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "SmtpPassword", m_objCipher.mfnc_strEncrypt(txtSmtpPassword.Text.Trim), False)
             Else
                 m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "Same", "False", False)
-                m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "SmtpUserID", txtSmtpUserID.Text.Trim, False)
-                m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "SmtpPassword", m_objCipher.mfnc_strEncrypt(txtSmtpPassword.Text.Trim), False)
             End If
+            ' SMTP credentials are stored from the SMTP fields: with "Same" they hold the copied
+            ' POP3 values, otherwise the separate account typed there.
+            m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "SmtpUserID", txtSmtpUserID.Text.Trim, False)
+            m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "SmtpPassword", m_objCipher.mfnc_strEncrypt(txtSmtpPassword.Text.Trim), False)
         Else
             m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "Authenticate", "False", False)
             m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "SmtpUserID", "", False)
