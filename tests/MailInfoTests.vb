@@ -29,13 +29,13 @@ Public Class MailInfoTests
         objDialog.txtPop3Server.Text = "pop.example.com"
         objDialog.txtPop3Port.Text = "110"
         objDialog.txtPop3UserID.Text = "popuser"
-        objDialog.txtPop3Password.Text = "poppass"
         objDialog.txtSmtpServer.Text = "smtp.example.com"
         objDialog.chkAuthenticate.Checked = True
         objDialog.optDiffer.Checked = True
         objDialog.optSame.Checked = True
         Assert.False(objDialog.txtSmtpUserID.Enabled)
         Assert.Equal("popuser", objDialog.txtSmtpUserID.Text)
+        objDialog.txtPop3Password.Text = "poppass"
         objDialog.cmdEntry.PerformClick()
 
         Assert.NotEqual("poppass", Stored("Pop3Password"))
@@ -102,10 +102,14 @@ Public Class MailInfoTests
         objDialog.optDiffer.Checked = True
         objDialog.txtSmtpUserID.Text = "smtpuser"
         objDialog.chkAuthenticate.Checked = False
+        objDialog.txtSmtpPort.Text = "587"
         objDialog.cmdEntry.PerformClick()
         Dim objMail As New entMailInfoD(mcst_strAddress)
         Assert.False(objMail.Authenticate)
         Assert.Equal({"", "", "False"}, {objMail.SmtpUserID, objMail.SmtpPassword, Stored("Authenticate")})
+        objDialog = OpenDialog()
+        Assert.Equal("587", objDialog.txtSmtpPort.Text)
+        objDialog.Close()
     End Sub
 
     <Fact>

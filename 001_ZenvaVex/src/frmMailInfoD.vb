@@ -127,8 +127,10 @@ Public Class frmMailInfoD
             bln_Authenticate = False
         End Try
         ' Changing the check fires chkAuthenticate_CheckedChanged, which overwrites txtSmtpPort
-        ' and re-reads "Same".
+        ' and re-reads "Same"; the loaded port is put back after it.
+        str_Value = txtSmtpPort.Text
         chkAuthenticate.Checked = bln_Authenticate
+        txtSmtpPort.Text = str_Value
         Try
             str_Value = m_objRegistry.gfnc_strRegistry("MailInfo\" & m_strMailAddress, "Same", False)
             If str_Value = "True" Then
@@ -159,10 +161,10 @@ Public Class frmMailInfoD
             Else
                 m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "Same", "False", False)
             End If
-            ' SMTP credentials are stored from the SMTP fields: with "Same" they hold the copied
-            ' POP3 values, otherwise the separate account typed there.
-            m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "SmtpUserID", txtSmtpUserID.Text.Trim, False)
-            m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "SmtpPassword", m_objCipher.mfnc_strEncrypt(txtSmtpPassword.Text.Trim), False)
+            ' SMTP credentials are stored from the POP3 fields as they are now with "Same",
+            ' otherwise from the separate account typed in the SMTP fields.
+            m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "SmtpUserID", If(optSame.Checked, txtPop3UserID, txtSmtpUserID).Text.Trim, False)
+            m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "SmtpPassword", m_objCipher.mfnc_strEncrypt(If(optSame.Checked, txtPop3Password, txtSmtpPassword).Text.Trim), False)
         Else
             m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "Authenticate", "False", False)
             m_objRegistry.gfnc_blnSetRegistry("MailInfo\" & m_strMailAddress, "SmtpUserID", "", False)
