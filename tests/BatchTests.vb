@@ -1,4 +1,6 @@
 Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
 Imports MimeKit
 Imports ZenvaVex.cngCipher
 
@@ -85,10 +87,29 @@ Public Class BatchTests
     Public Sub SubjectRulesTakeOnlyRealDatesAndTimes()
         Dim strRejected As String() = {Mail("991231 2460 x", "x"), Mail("991231  0900 x", "x"), Mail("991231 0900", "x"), Mail("991331 0900 x", "x")}
         m_objPeer.Mailbox.AddRange(strRejected)
-        m_objPeer.Mailbox.AddRange({Mail("991231 930 朝", "本文"), Mail("991231 0800 comma", "a,b")})
+        m_objPeer.Mailbox.AddRange({Mail("991231 930 朝", "本文"), Mail("991231 0800 a,b", "c,d")})
         RunBatch()
         Assert.Equal(strRejected, m_objPeer.Mailbox)
-        Assert.Equal({"99/12/31 09:30,朝,本文", ",,"}, {GetEntry(0), GetEntry(1)})
+        Assert.Equal({"99/12/31 09:30,朝,本文", "99/12/31 08:00,a，b,c,d"}, {GetEntry(0), GetEntry(1)})
+    End Sub
+
+    <Fact>
+    Public Sub NoScheduleIsLostWhenAServerFails()
+        Dim objClosed As New TcpListener(IPAddress.Loopback, 0)
+        objClosed.Start()
+        objClosed.Stop()
+        objRegistryD.gfnc_blnSetRegistry("MailInfo\me@example.com", "SmtpPort", CStr(CType(objClosed.LocalEndpoint, IPEndPoint).Port), False)
+        m_objPeer.RetrFails = True
+        m_objPeer.Mailbox.Add(Mail("991231 0900 x", "x"))
+        SetEntry(0, "00/01/01 00:00", "due", "x")
+        Answering(Nothing, Sub() RunBatch())
+        Assert.Single(m_objPeer.Mailbox)
+        Assert.Equal("00/01/01 00:00,due,x", GetEntry(0))
+
+        SetAccount(True, True)
+        objRegistryD.gfnc_blnSetRegistry("MailInfo\me@example.com", "Pop3Password", "", False)
+        Assert.Single(RunBatch())
+        Assert.Equal(",,", GetEntry(0))
     End Sub
 
     <Theory>

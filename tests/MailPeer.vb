@@ -5,8 +5,9 @@ Imports System.Threading
 
 ''' <summary>
 ''' A loopback POP3 and SMTP peer for the tests: POP3 serves Mailbox (raw messages) to PopUser with
-''' PopPassword and removes what was deleted at QUIT; SMTP takes AUTH LOGIN into Logins and each
-''' mail's DATA into Sent. Each serves one session at a time until it is disposed.
+''' PopPassword, refuses RETR while RetrFails and removes what was deleted at QUIT; SMTP takes AUTH
+''' LOGIN into Logins and each mail's DATA into Sent. Each serves one session at a time until it is
+''' disposed.
 ''' </summary>
 Public Class MailPeer
     Implements IDisposable
@@ -14,6 +15,7 @@ Public Class MailPeer
     Public ReadOnly Mailbox As New List(Of String)
     Public ReadOnly Sent As New List(Of String)
     Public ReadOnly Logins As New List(Of String)
+    Public RetrFails As Boolean
     Public Const PopUser As String = "popuser"
     Public Const PopPassword As String = "poppass"
     Private ReadOnly m_objPop As New TcpListener(IPAddress.Loopback, 0)
@@ -77,6 +79,7 @@ Public Class MailPeer
                     Next
                     objWriter.WriteLine(".")
                 Case "TOP", "RETR"
+                    If RetrFails AndAlso strArgs(0).ToUpper() = "RETR" Then objWriter.WriteLine("-ERR") : Continue Do
                     Dim strMail As String = Mailbox(CInt(strArgs(1)) - 1)
                     If strArgs(0).ToUpper() = "TOP" Then strMail = strMail.Substring(0, strMail.IndexOf(vbCrLf & vbCrLf) + 4)
                     objWriter.WriteLine("+OK")

@@ -50,7 +50,7 @@ Public Class ScheduleScreenTests
     Public Sub VersionMenuOpensAboutDialogThatItsButtonCloses()
         Dim objAbout As frmAbout = Nothing
         Dim objIdle As EventHandler = Sub()
-                                          objAbout = Application.OpenForms.OfType(Of frmAbout)().FirstOrDefault()
+                                          objAbout = If(objAbout, Application.OpenForms.OfType(Of frmAbout)().FirstOrDefault())
                                           If objAbout IsNot Nothing AndAlso objAbout.Visible Then objAbout.cmdOK.PerformClick()
                                       End Sub
         AddHandler Application.Idle, objIdle
@@ -58,6 +58,14 @@ Public Class ScheduleScreenTests
         RemoveHandler Application.Idle, objIdle
         Assert.Contains("sndScheduleMail", objAbout.lblVersion.Text)
         Assert.False(objAbout.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub RecipientMenuStoresTheTypedAddressAndCancelKeepsIt()
+        Dim objScreen As frmSndScheduleMail = OpenScreen()
+        Answering("you@example.com", Sub() objScreen.mnuRiverseAddress.PerformClick())
+        Answering(Nothing, Sub() objScreen.mnuRiverseAddress.PerformClick())
+        Assert.Equal("you@example.com", objRegistryD.gfnc_strRegistry("sndScheduleMail", "RiverseAddess", False))
     End Sub
 
     <Fact>

@@ -29,6 +29,29 @@ Module TestKit
         Return objForm
     End Function
 
+    ''' <summary>
+    ''' Runs objAction while answering each modal box it shows (InputBox, MessageBox): strText is typed
+    ''' and the box accepted, or with Nothing the box is closed as Cancel closes it.
+    ''' </summary>
+    Public Sub Answering(ByVal strText As String, ByVal objAction As Action)
+        Dim objIdle As EventHandler = Sub()
+                                          Dim objBox As Form = Application.OpenForms.OfType(Of Form)().FirstOrDefault(Function(f) f.Modal AndAlso f.Visible)
+                                          If objBox Is Nothing Then Exit Sub
+                                          If strText Is Nothing Then
+                                              objBox.Close()
+                                          Else
+                                              objBox.Controls.OfType(Of TextBox)().Single().Text = strText
+                                              objBox.AcceptButton.PerformClick()
+                                          End If
+                                      End Sub
+        AddHandler Application.Idle, objIdle
+        Try
+            objAction()
+        Finally
+            RemoveHandler Application.Idle, objIdle
+        End Try
+    End Sub
+
     Public Sub SetEntry(ByVal intIdx As Integer, ByVal strDateTime As String, ByVal strTitle As String, ByVal strBody As String)
         objRegistryD.gfnc_blnSetRegistry("sndScheduleMail", "DateTime_" & Format(intIdx, "00"), strDateTime, False)
         objRegistryD.gfnc_blnSetRegistry("sndScheduleMail", "Title_" & Format(intIdx, "00"), strTitle, False)

@@ -122,16 +122,20 @@ Public Class frmSndScheduleMail
         ' レジストリクラス
         Dim objRegistryD As New edtRegistryD
         Dim strMsg As String
+        Dim strRiverseAddress As String
 
         ' メール送信先アドレスの設定画面を表示する
         strMsg = "送信先メールアドレスを入力して下さい"
 
         ' The key name RiverseAddess must match the one read in msub_sndMail. Cancelling the
-        ' InputBox passes an empty string.
-        objRegistryD.gfnc_blnSetRegistry("sndScheduleMail", _
-                                         "RiverseAddess", _
-                                         InputBox(strMsg, "スケジュールメール - 評価版", "ex)xxx@ezweb.ne.jp"), _
-                                         False)
+        ' InputBox gives an empty string, which leaves the stored address untouched.
+        strRiverseAddress = InputBox(strMsg, "スケジュールメール - 評価版", "ex)xxx@ezweb.ne.jp")
+        If strRiverseAddress.Trim.Length > 0 Then
+            objRegistryD.gfnc_blnSetRegistry("sndScheduleMail", _
+                                             "RiverseAddess", _
+                                             strRiverseAddress, _
+                                             False)
+        End If
 
     End Sub
 
@@ -596,19 +600,21 @@ Public Class frmSndScheduleMail
         AddHandler m_objPop.MessageReceive, AddressOf PopClient_MessageReceive
         AddHandler m_objPop.MessageSend, AddressOf PopClient_MessageSend
 
+        ' The table is loaded before connecting, so that the entries are sent even when the POP
+        ' server fails, and m_intEntryCNT holds the registry count before this batch of mails is
+        ' counted against the twelve slots.
+        ' スケジュールの読み込み
+        m_objDataTable = gfnc_objReadDataTable()
+
         ' POPサーバーへ接続
         If m_objPop.Connect Then
-            ' The table is reloaded after connecting so that m_intEntryCNT holds the registry
-            ' count before this batch of mails is counted against the twelve slots.
             cntEnd = m_objPop.MailDatas.Length
-            ' スケジュールの読み込み
-            m_objDataTable = gfnc_objReadDataTable()
             ' メール件数分ループ（０スタート）
             For cntIdx = 0 To cntEnd - 1
                 objMailData = m_objPop.MailDatas(cntIdx)
-                ' mfnc_blnScheduleMail returns True as soon as the subject parses, before the body
-                ' or the slot count is looked at. Every such mail is deleted from the server,
-                ' including those that went only into the overflow report.
+                ' mfnc_blnScheduleMail returns True once the mail is stored or put into the
+                ' overflow report. Every such mail is deleted from the server, including those
+                ' that went only into the overflow report.
                 If mfnc_blnScheduleMail(objMailData) Then
                     objMailData.Delete()
                 End If
@@ -734,10 +740,9 @@ Public Class frmSndScheduleMail
                         Next
 
                         ' タイトルの長さを２行までに制限する
-                        strMailData = strMailData & LeftB(strTitle.Trim, 32) & ","
-
-                        ' 該当データ有り
-                        blnRtn = True
+                        ' A comma in the title becomes a full-width one, so that the record's first
+                        ' two commas still part the time, the title and the body.
+                        strMailData = strMailData & LeftB(strTitle.Trim.Replace(",", "，"), 32) & ","
 
                     End If
 
@@ -774,6 +779,9 @@ Public Class frmSndScheduleMail
 
                     ' 登録項目数カウント
                     m_intEntryCNT += 1
+
+                    ' 該当データ有り
+                    blnRtn = True
 
                 End If
 
@@ -898,11 +906,11 @@ Public Class frmSndScheduleMail
                                            cntPort)
         End If
 
-        ' A failed connection shows a message box and returns without raising an error to the
-        ' caller.
+        ' A failed connection shows a message box and raises an error, so that the caller keeps
+        ' what was to be sent.
         If Not objSmtpClient.Connect Then
             MessageBox.Show("接続失敗")
-            Exit Sub
+            Throw New Exception("接続失敗")
         End If
 
         objSmtpClient.SendMail(objMailWriter)
@@ -952,10 +960,10 @@ Public Class frmSndScheduleMail
         Dim objDataRow As DataRow
         Dim strValue() As String
 
-        strValue = strSchedule.Split(","c)
+        ' The record splits into at most three parts. The time and the title hold no comma, so
+        ' any comma after the second belongs to the body.
+        strValue = strSchedule.Split(New Char() {","c}, 3)
 
-        ' Exactly three comma-separated parts are needed. A comma inside the title or the body
-        ' gives more parts, and the row is not added.
         If strValue.Length = 3 Then
 
             objDataRow = m_objDataTable.NewRow
