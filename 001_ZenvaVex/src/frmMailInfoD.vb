@@ -1,6 +1,5 @@
 Option Strict On
 
-Imports edtRegistryD.Registry
 Imports ZenvaVex.CustomControl
 Imports ZenvaVex.cngCipher
 
@@ -13,9 +12,6 @@ Public Class frmMailInfoD
     Private m_strMailAddress As String
     Private m_objRegistry As New edtRegistryD
     Private m_objCipher As New clsCipher
-    Private Sub frmMailInfo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim objRegistry As New edtRegistryD
-    End Sub
 
     ''' <summary>
     ''' m_strMailAddress stays Nothing here, so a save would write under "MailInfo\" itself, and the

@@ -595,7 +595,7 @@ Public Class frmSndScheduleMail
                                              objMailADD.Pop3Password)
 
         m_objPop = New PopClient(objBasicPopLogon, _
-                                 objMailADD.Pop3Server.ToString, _
+                                 objMailADD.Pop3Server, _
                                  objMailADD.Pop3Port)
         AddHandler m_objPop.MessageReceive, AddressOf PopClient_MessageReceive
         AddHandler m_objPop.MessageSend, AddressOf PopClient_MessageSend
